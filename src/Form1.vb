@@ -95,8 +95,8 @@ Partial Public Class Form1
             XmlReader.ReadBinHex(bytes, 0, Size)
             Dim s As MemoryStream = New MemoryStream()
             s.Write(bytes, 0, bytes.Length)
+            ' The bitmap reads from s for as long as it lives, so s stays open.
             bmp = New Bitmap(s)
-            s.Close()
         End If
         XmlReader.Close()
         Return bmp
