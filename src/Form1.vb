@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.Xml
 Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
 
     Public Sub New()
         MyBase.New()
