@@ -87,7 +87,7 @@ Partial Public Class Form1
         XmlReader.MoveToContent() ' skip forward to next content node
         ' Any root other than jpeg returns Nothing, which leaves the picture box empty.
         If XmlReader.LocalName = "jpeg" Then
-            Dim Size As Integer = Convert.ToInt32(XmlReader.Item("Size").ToString())
+            Dim Size As Integer = Convert.ToInt32(XmlReader.Item("Size"))
             ' VB sizes arrays by upper bound: a Size of 100 gives 101 bytes, and ReadBinHex fills
             ' only the first 100.
             Dim bytes(Size) As Byte
